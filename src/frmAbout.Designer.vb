@@ -27,6 +27,7 @@ Partial Class frmAbout
         Me.lblVersion = New System.Windows.Forms.Label()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.cmdOK = New System.Windows.Forms.Button()
+        Me.cmdSysInfo = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.lblDisclaimer = New System.Windows.Forms.Label()
         Me.lblBuildDate = New System.Windows.Forms.Label()
@@ -68,6 +69,15 @@ Partial Class frmAbout
         Me.cmdOK.Text = "OK"
         Me.cmdOK.UseVisualStyleBackColor = True
         '
+        'cmdSysInfo
+        '
+        Me.cmdSysInfo.Location = New System.Drawing.Point(244, 283)
+        Me.cmdSysInfo.Name = "cmdSysInfo"
+        Me.cmdSysInfo.Size = New System.Drawing.Size(83, 23)
+        Me.cmdSysInfo.TabIndex = 4
+        Me.cmdSysInfo.Text = "&System Info..."
+        Me.cmdSysInfo.UseVisualStyleBackColor = True
+        '
         'Label3
         '
         Me.Label3.AutoSize = True
@@ -106,6 +116,7 @@ Partial Class frmAbout
         Me.Controls.Add(Me.lblBuildDate)
         Me.Controls.Add(Me.lblDisclaimer)
         Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.cmdSysInfo)
         Me.Controls.Add(Me.cmdOK)
         Me.Controls.Add(Me.PictureBox2)
         Me.Controls.Add(Me.lblVersion)
@@ -124,6 +135,7 @@ Partial Class frmAbout
     Friend WithEvents lblVersion As System.Windows.Forms.Label
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents cmdSysInfo As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents lblDisclaimer As System.Windows.Forms.Label
     Friend WithEvents lblBuildDate As System.Windows.Forms.Label

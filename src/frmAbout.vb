@@ -56,7 +56,7 @@ Public Class frmAbout
 		lblBuildDate.Text = String.Format("Release Date: {0}", (New System.IO.FileInfo(Reflection.Assembly.GetExecutingAssembly.Location)).LastWriteTime.ToLongDateString)
 	End Sub
 	
-	Private Sub cmdSysInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub cmdSysInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSysInfo.Click
 		StartSysInfo()
 	End Sub
 	
@@ -140,10 +140,10 @@ ErrHandler:
 				KeyVal = tmpVal ' Copy String Value
 			Case REG_DWORD ' Double Word Registry Key Data Type
 				' DWORD data is stored low byte first, so the characters are walked from last to
-				' first to build the hex digits high byte first. tmpVal was already trimmed to the
-				' returned size, so only data bytes are read.
+				' first to build the hex digits high byte first, two for each byte. tmpVal was already
+				' trimmed to the returned size, so only data bytes are read.
 				For i = Len(tmpVal) To 1 Step -1 ' Convert Each Bit
-					KeyVal = KeyVal & Hex(Asc(Mid(tmpVal, i, 1))) ' Build Value Char. By Char.
+					KeyVal = KeyVal & VB.Right("0" & Hex(Asc(Mid(tmpVal, i, 1))), 2) ' Build Value Char. By Char.
 				Next 
 				KeyVal = VB6.Format("&h" & KeyVal, "")
 		End Select
