@@ -30,10 +30,13 @@ Public Class SysInfoTests
     End Sub
 
     <Fact>
-    Public Sub StartSysInfoRunsTheProgramThatPathNames()
+    Public Sub SystemInfoButtonRunsTheProgramThatPathNames()
         Dim marker = WriteProgram("sysinfo.sh")
         UseRegistry("SOFTWARE\Microsoft\Shared Tools\MSINFO|PATH|" & Path.Combine(folder, "sysinfo.sh"))
-        Call New frmAbout().StartSysInfo()
+        Using form As New frmAbout
+            form.Show()
+            CType(form.Controls("cmdSysInfo"), Windows.Forms.Button).PerformClick()
+        End Using
         AssertRan(marker)
     End Sub
 
