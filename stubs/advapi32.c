@@ -18,6 +18,12 @@
 
 static char *open_keys[MAX_KEYS];
 
+/* The key path that a handle stands for, or NULL for a handle that is not open. */
+static char *open_key(int hKey)
+{
+    return hKey >= 1 && hKey <= MAX_KEYS ? open_keys[hKey - 1] : NULL;
+}
+
 /* Looks for the line of key (and of name, unless NULL), copies its data; says whether found. */
 static int find_value(const char *key, const char *name, char *data, size_t size)
 {
@@ -65,9 +71,9 @@ int RegQueryValueExA(int hKey, const char *lpValueName, int lpReserved, int *lpT
     char data[2048];
     unsigned char bytes[2048];
     int size, type;
-    if (hKey < 1 || hKey > MAX_KEYS || !open_keys[hKey - 1])
+    if (!open_key(hKey))
         return ERROR_INVALID_HANDLE;
-    if (!find_value(open_keys[hKey - 1], lpValueName ? lpValueName : "", data, sizeof data))
+    if (!find_value(open_key(hKey), lpValueName ? lpValueName : "", data, sizeof data))
         return ERROR_FILE_NOT_FOUND;
     if (strncasecmp(data, "dword:", 6) == 0) {
         unsigned long value = strtoul(data + 6, NULL, 16);
@@ -94,7 +100,7 @@ int RegQueryValueExA(int hKey, const char *lpValueName, int lpReserved, int *lpT
 
 int RegCloseKey(int hKey)
 {
-    if (hKey < 1 || hKey > MAX_KEYS || !open_keys[hKey - 1])
+    if (!open_key(hKey))
         return ERROR_INVALID_HANDLE;
     free(open_keys[hKey - 1]);
     open_keys[hKey - 1] = NULL;
