@@ -110,7 +110,7 @@ ErrHandler:
 		'------------------------------------------------------------
 		'Retrieves Registry Key Values...
 		'------------------------------------------------------------
-		rc = RegOpenKeyEx(KeyRoot, KeyName, 0, KEY_ALL_ACCESS, hKey) ' Open Registry Key
+		rc = RegOpenKeyEx(KeyRoot, KeyName, 0, KEY_QUERY_VALUE, hKey) ' Open Registry Key
 		
 		If rc <> ERROR_SUCCESS Then GoTo GetKeyError ' Handle Error...
 		

@@ -2,7 +2,8 @@
  * (RegOpenKeyExA, RegQueryValueExA, RegCloseKey); Windows' registry is not to be had here.
  * Values under HKEY_LOCAL_MACHINE are read from the text file named by REGISTRY_FILE, one a
  * line: key path|value name|data. Data written dword:XXXXXXXX is a REG_DWORD, any other a REG_SZ.
- * Keys and names match without regard to case. */
+ * Keys and names match without regard to case. The file is only read, as HKEY_LOCAL_MACHINE is by a
+ * user without administrator rights, so a key asked for with any write right is refused. */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
@@ -10,11 +11,14 @@
 
 #define HKEY_LOCAL_MACHINE ((int)0x80000002)
 #define ERROR_FILE_NOT_FOUND 2
+#define ERROR_ACCESS_DENIED 5
 #define ERROR_INVALID_HANDLE 6
 #define ERROR_MORE_DATA 234
 #define REG_SZ 1
 #define REG_DWORD 4
 #define MAX_KEYS 16
+/* KEY_SET_VALUE, KEY_CREATE_SUB_KEY, KEY_CREATE_LINK, DELETE, WRITE_DAC and WRITE_OWNER */
+#define WRITE_RIGHTS 0xD0026
 
 static char *open_keys[MAX_KEYS];
 
@@ -56,6 +60,8 @@ int RegOpenKeyExA(int hKey, const char *lpSubKey, int ulOptions, int samDesired,
     int i;
     if (hKey != HKEY_LOCAL_MACHINE || !lpSubKey || !find_value(lpSubKey, NULL, NULL, 0))
         return ERROR_FILE_NOT_FOUND;
+    if (samDesired & WRITE_RIGHTS)
+        return ERROR_ACCESS_DENIED;
     for (i = 0; i < MAX_KEYS; i++) {
         if (!open_keys[i]) {
             open_keys[i] = strdup(lpSubKey);
