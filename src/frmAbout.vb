@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.io
+Imports System.IO
 Imports System.Reflection
 Imports Microsoft.VisualBasic.Compatibility
 Imports VB = Microsoft.VisualBasic
@@ -20,7 +20,7 @@ Public Class frmAbout
 	Private Const KEY_ENUMERATE_SUB_KEYS As Short = &H8
 	Private Const KEY_NOTIFY As Short = &H10
 	Private Const KEY_CREATE_LINK As Short = &H20
-	Private Const KEY_ALL_ACCESS As Double = &H2003F
+	Private Const KEY_ALL_ACCESS As Integer = &H2003F
 	
 	''' <summary>
 	''' The ANSI entry points are declared so that one character maps to one byte, which keeps the
@@ -117,7 +117,7 @@ ErrHandler:
 		' The buffer is pre-filled to 1024 characters because the ANSI call writes into this
 		' string in place. KeyValSize passes in the capacity and comes back holding the byte count
 		' actually written.
-		tmpVal = New String(Chr(0), CInt(1024)) ' Allocate Variable Space
+		tmpVal = New String(Chr(0), 1024) ' Allocate Variable Space
 		KeyValSize = 1024 ' Mark Variable Size
 		
 		rc = RegQueryValueEx(hKey, SubKeyRef, 0, KeyValType, tmpVal, KeyValSize) ' Retrieve Registry Key Value...
