@@ -43,7 +43,7 @@ Public Class frmAbout
 		Left = CInt((System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - Width) / 2)
 		Top = CInt((System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Height) / 2)
 		
-		lblDisclaimer.Text = String.Format("This product is supplied free of charge by the " & "Contoso Learning Agency. It is supplied 'as i" & "s' without any warranty of any kind, " & " express" & " or implied. The CLA does not warrant that the operations o" & "f the product will be uninterrupted or error free," & "  n" & "or do they assume any responsibility or liability whatsoev" & "er for any damages suffered as a result of " & "the use of, or inability to use, the product.")
+		lblDisclaimer.Text = "This product is supplied free of charge by the Contoso Learning Agency. It is supplied 'as is' without any warranty of any kind,  express or implied. The CLA does not warrant that the operations of the product will be uninterrupted or error free,  nor do they assume any responsibility or liability whatsoever for any damages suffered as a result of the use of, or inability to use, the product."
 		lblNameYear.Text = Application.ProductName
 		lblNameYear.BackColor = System.Drawing.Color.White
 		lblVersion.BackColor = System.Drawing.Color.White
